@@ -20,6 +20,7 @@ Public Class frmMain
     Dim NimaanNumber As Integer = 0
     Dim ShlichChadasha As DateTime = Now.AddMinutes(5000)
     Dim ShlichaPoelet As Integer = 0
+    Dim ZmanNotar As TimeSpan
     Private Sub frmMain_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Peilut &= vbCrLf
         Peilut &= "Start: " & Now() & vbCrLf
@@ -332,7 +333,7 @@ Public Class frmMain
             End If
             tmrNow.Enabled = True
             Application.DoEvents()
-            ShlichChadasha = Now.AddMinutes(CDbl(cmbMinutes.Text))
+            If ShlichaPoelet = 1 Then ShlichChadasha = Now.AddMinutes(CDbl(cmbMinutes.Text))
         End If
         If NimaanNumber = lstRecipients.Items.Count - 1 Then
             NimaanNumber = -1
@@ -372,13 +373,14 @@ Public Class frmMain
             btnPause.Text = "Continue"
             ShlichaPoelet = 0
             lblPrgbarAchuz.Text = "Pause"
+            ZmanNotar = ShlichChadasha - Now
             ShlichChadasha = Now.AddMinutes(5000)
             prgbRun.Visible = False
             MsgBox("The software has been paused." & vbCrLf & "When ready, click CONTINUE", vbInformation, "Paused")
         Else
             btnPause.Text = "Pause"
             ShlichaPoelet = 1
-            ShlichChadasha = Now.AddMinutes(CDbl(cmbMinutes.Text))
+            ShlichChadasha = Now.Add(ZmanNotar)
             prgbRun.Visible = True
         End If
     End Sub
