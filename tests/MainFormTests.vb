@@ -21,8 +21,7 @@ Public Class MainFormTests
     End Sub
 
     ' Fills the boxes, chooses the workbook and clicks Send Now!
-    Friend Shared Function Hatchel(Workbook As String, Minutes As String, Subject As String) As frmMain
-        Dim Main As frmMain = PatachMain()
+    Friend Shared Function Hatchel(Main As frmMain, Workbook As String, Minutes As String, Subject As String) As frmMain
         Main.txtAccountName.Text = "sender"
         Main.txtAccountPassword.Text = "secret"
         Main.txtSubject.Text = Subject
@@ -41,6 +40,7 @@ Public Class MainFormTests
     <Fact>
     Public Sub Login_OpensMainWithVersionClockAndTheCountrysCpaAds()
         Ui.Run(Sub()
+                   Eretz = ""
                    Dim Login As frmLogin = Global.Fast_Email_Machine.My.MyProject.Forms.frmLogin
                    Login.Show()
                    Login.txtUserEmail.Text = "user@mail.example"
@@ -69,6 +69,7 @@ Public Class MainFormTests
                    Main = PatachMain()
                    Assert.Empty(CpaUrls(Main))
                    Main.Hide()
+                   Eretz = "Israel IL"
                End Sub)
     End Sub
 
@@ -108,7 +109,7 @@ Public Class MainFormTests
     <Fact>
     Public Sub SendNow_RefusesEmptyAccountOrMessage()
         Ui.Run(Sub()
-                   Dim Main As frmMain = Hatchel("recipients.xlsx", "5", "")
+                   Dim Main As frmMain = Hatchel(PatachMain(), "recipients.xlsx", "5", "")
                    Assert.Equal({"Empty Message: Your subject or message body is empty"}, Ui.Messages)
                    Main.txtSubject.Text = "Subject"
                    Main.txtAccountPassword.Text = ""
@@ -125,7 +126,7 @@ Public Class MainFormTests
     <Fact>
     Public Sub SendNow_ListsTheGoodAddressesAndReportsEachWrongOne()
         Ui.Run(Sub()
-                   Dim Main As frmMain = Hatchel("recipients.xlsx", "5", "Subject")
+                   Dim Main As frmMain = Hatchel(PatachMain(), "recipients.xlsx", "5", "Subject")
                    Assert.Equal(2, Ui.Messages.Count)
                    Assert.All(Ui.Messages, Sub(Message) Assert.StartsWith("Format Email Error: The email", Message))
                    Assert.Contains("no-at-sign.example", Ui.Messages(0))
@@ -142,7 +143,7 @@ Public Class MainFormTests
     <Fact>
     Public Sub Pause_ShowsItsMessageAndTurnsIntoContinue()
         Ui.Run(Sub()
-                   Dim Main As frmMain = Hatchel("send.xlsx", "5", "Subject")
+                   Dim Main As frmMain = Hatchel(PatachMain(), "send.xlsx", "5", "Subject")
                    Main.btnPause.PerformClick()
                    Assert.Equal({"Paused: The software has been paused." & vbCrLf & "When ready, click CONTINUE"}, Ui.Messages)
                    Assert.Equal("Continue", Main.btnPause.Text)
@@ -159,7 +160,7 @@ Public Class MainFormTests
     <Fact>
     Public Sub Stop_ResetsTheWindow()
         Ui.Run(Sub()
-                   Dim Main As frmMain = Hatchel("send.xlsx", "5", "Subject")
+                   Dim Main As frmMain = Hatchel(PatachMain(), "send.xlsx", "5", "Subject")
                    Main.btnStop.PerformClick()
                    Assert.True(Main.btnStart.Enabled)
                    Assert.True(Main.cmbMinutes.Enabled)

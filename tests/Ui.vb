@@ -1,6 +1,7 @@
 Imports System.Collections.Concurrent
 Imports System.Reflection
 Imports System.Threading
+Imports Fast_Email_Machine
 
 ' Runs the tests' steps on one UI thread, pumps its messages, answers the message boxes and the
 ' file dialog that the program opens, and keeps what they said.
@@ -36,6 +37,7 @@ Friend Module Ui
     Private Sub [Loop]()
         ' The program reads cpa.xlsx beside its exe: under the test runner, the test host's folder.
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "cpa.xlsx"), Path.Combine(Application.StartupPath, "cpa.xlsx"), True)
+        Eretz = "Israel IL"
         AddHandler Application.ThreadException, Sub(s, e) Errors.Add(e.Exception)
         Dim Closer As New System.Windows.Forms.Timer With {.Interval = 100}
         AddHandler Closer.Tick, AddressOf AnswerDialogs
