@@ -12,6 +12,9 @@ if [ ! -f cert/smtp.pfx ]; then
   openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj /CN=smtp.gmail.com \
     -addext subjectAltName=DNS:smtp.gmail.com -keyout cert/key.pem -out cert/cert.pem 2>/dev/null
   openssl pkcs12 -export -legacy -passout pass: -inkey cert/key.pem -in cert/cert.pem -out cert/smtp.pfx
+  for old in ~/.config/.mono/certs/Trust/*.cer; do  # an earlier checkout's certificate
+    openssl x509 -inform DER -in "$old" -noout -subject 2>/dev/null | grep -q "CN = smtp.gmail.com" && rm "$old"
+  done
   cert-sync --user cert/cert.pem > /dev/null
 fi
 open() { (exec 3<>"/dev/tcp/127.0.0.1/$1") 2>/dev/null; }
