@@ -7,20 +7,18 @@ cd "$(dirname "$0")"
 for host in smtp.gmail.com publisher.example; do
   grep -q "^127.0.0.1 $host\$" /etc/hosts || echo "127.0.0.1 $host" >> /etc/hosts
 done
-if [ ! -f cert/smtp.pfx ]; then
-  mkdir -p cert
+cert=~/.config/smtp-stand-in  # one certificate for every checkout, so that Mono trusts only it
+if [ ! -f $cert/smtp.pfx ]; then
+  mkdir -p $cert
   openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj /CN=smtp.gmail.com \
-    -addext subjectAltName=DNS:smtp.gmail.com -keyout cert/key.pem -out cert/cert.pem 2>/dev/null
-  openssl pkcs12 -export -legacy -passout pass: -inkey cert/key.pem -in cert/cert.pem -out cert/smtp.pfx
-  for old in ~/.config/.mono/certs/Trust/*.cer; do  # an earlier checkout's certificate
-    openssl x509 -inform DER -in "$old" -noout -subject 2>/dev/null | grep -q "CN = smtp.gmail.com" && rm "$old"
-  done
-  cert-sync --user cert/cert.pem > /dev/null
+    -addext subjectAltName=DNS:smtp.gmail.com -keyout $cert/key.pem -out $cert/cert.pem 2>/dev/null
+  openssl pkcs12 -export -legacy -passout pass: -inkey $cert/key.pem -in $cert/cert.pem -out $cert/smtp.pfx
 fi
+cert-sync --user $cert/cert.pem > /dev/null
 open() { (exec 3<>"/dev/tcp/127.0.0.1/$1") 2>/dev/null; }
 if ! open 587; then
   dotnet build -v q -nologo smtp > /dev/null
-  nohup mono smtp/bin/Debug/net48/SmtpServer.exe cert/smtp.pfx mailbox > smtp.log 2>&1 &
+  nohup mono smtp/bin/Debug/net48/SmtpServer.exe $cert/smtp.pfx mailbox > smtp.log 2>&1 &
 fi
 if ! open 80; then
   nohup python3 -m http.server 80 --bind 127.0.0.1 --directory publisher.example > http.log 2>&1 &
