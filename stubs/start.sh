@@ -1,10 +1,10 @@
 #!/bin/bash
-# Starts the stand-ins (run as root): points smtp.gmail.com and publisher.example at this machine,
+# Starts the stand-ins (run as root): points the hosts the program names at this machine,
 # makes the SMTP stand-in's certificate and has Mono trust it, then starts the SMTP stand-in on
 # 127.0.0.1:587 and the ads file server on 127.0.0.1:80, each once. Logs: stubs/*.log.
 set -e
 cd "$(dirname "$0")"
-for host in smtp.gmail.com publisher.example; do
+for host in smtp.gmail.com publisher.example best.vendor.example www.vendor.example makemoney.vendor.example; do
   grep -q "^127.0.0.1 $host\$" /etc/hosts || echo "127.0.0.1 $host" >> /etc/hosts
 done
 cert=~/.config/smtp-stand-in  # one certificate for every checkout, so that Mono trusts only it
