@@ -168,7 +168,7 @@ Public Class MainFormTests
                    Assert.False(Main.btnPause.Enabled)
                    Assert.False(Main.prgbRun.Visible)
                    Assert.False(Main.lblPrgbarAchuz.Visible)
-                   Assert.False(Ui.Wait(Function() False, 1.5))
+                   Ui.Wait(Function() False, 1.5) ' a few ticks pass
                    Assert.Equal(0, Main.prgbRun.Value)
                    Main.Hide()
                End Sub)

@@ -46,15 +46,15 @@ Friend Class Engine
         If TypeOf msg Is IConstructionCallMessage Then
             Return EnterpriseServicesHelper.CreateConstructionReturnMessage(CType(msg, IConstructionCallMessage), CType(GetTransparentProxy(), MarshalByRefObject))
         End If
-        Dim Kria As IMethodCallMessage = CType(msg, IMethodCallMessage)
-        Dim Name As String = Kria.MethodName
+        Dim Request As IMethodCallMessage = CType(msg, IMethodCallMessage)
+        Dim Name As String = Request.MethodName
         Dim Result As Object = Nothing
         If Name.StartsWith("add_") Then
-            Handlers(Name.Substring(4)) = [Delegate].Combine(Handler(Name.Substring(4)), CType(Kria.Args(0), [Delegate]))
+            Handlers(Name.Substring(4)) = [Delegate].Combine(Handler(Name.Substring(4)), CType(Request.Args(0), [Delegate]))
         ElseIf Name.StartsWith("remove_") Then
-            Handlers(Name.Substring(7)) = [Delegate].Remove(Handler(Name.Substring(7)), CType(Kria.Args(0), [Delegate]))
-        ElseIf Name = "Go" AndAlso TypeOf Kria.Args(0) Is String Then
-            Dim Url As String = CStr(Kria.Args(0))
+            Handlers(Name.Substring(7)) = [Delegate].Remove(Handler(Name.Substring(7)), CType(Request.Args(0), [Delegate]))
+        ElseIf Name = "Go" AndAlso TypeOf Request.Args(0) Is String Then
+            Dim Url As String = CStr(Request.Args(0))
             Console.WriteLine(Url)
             Handler("LoadStarted")?.DynamicInvoke(Me, New LoadStartedEventArgs(Url, ""))
             Handler("LoadCommited")?.DynamicInvoke(Me, New LoadCommitedEventArgs(Url))
@@ -62,14 +62,14 @@ Friend Class Engine
         ElseIf Name = "get_Navigation" Then
             Result = GetTransparentProxy()
         Else
-            Dim Returns As Type = CType(Kria.MethodBase, Reflection.MethodInfo).ReturnType
+            Dim Returns As Type = CType(Request.MethodBase, Reflection.MethodInfo).ReturnType
             If Returns Is GetType(Boolean) Then
                 Result = Name = "Load" OrElse Name = "get_Initialized"
             ElseIf Returns.IsValueType AndAlso Returns IsNot GetType(Void) Then
                 Result = Activator.CreateInstance(Returns)
             End If
         End If
-        Return New ReturnMessage(Result, Nothing, 0, Kria.LogicalCallContext, Kria)
+        Return New ReturnMessage(Result, Nothing, 0, Request.LogicalCallContext, Request)
     End Function
 
     Private Function Handler(Name As String) As [Delegate]
