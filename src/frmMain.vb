@@ -3,6 +3,8 @@ Imports System.Net.Mail
 Imports Microsoft.Office.Interop
 Imports System.IO
 Imports System.Math
+Imports System.Security.Cryptography
+Imports System.Text
 
 Public Class frmMain
     Dim FileName As String = ""
@@ -80,6 +82,7 @@ Public Class frmMain
                 PirsomFile = sr.ReadLine()
                 txtAccountPassword.Text = PirsomFile
                 sr.Close()
+                txtAccountPassword.Text = Encoding.UTF8.GetString(ProtectedData.Unprotect(Convert.FromBase64String(PirsomFile), Nothing, DataProtectionScope.CurrentUser))
             Else
                 txtAccountName.Text = ""
                 txtAccountPassword.Text = ""
@@ -189,7 +192,7 @@ Public Class frmMain
     Private Sub HatzegAds()
         Randomize()
         Try
-            CpaAdsMone = Ran.Next(1, lstCpa.Items.Count)
+            CpaAdsMone = Ran.Next(0, lstCpa.Items.Count)
             CpaAdUrl = lstCpa.Items(CpaAdsMone).ToString()
         Catch ex As Exception
             CpaAdUrl = "https://makemoney.vendor.example/"
@@ -245,6 +248,8 @@ Public Class frmMain
             cBaseMailMessage.Subject = txtSubject.Text
             cBaseMailMessage.Body = GufHodaa
             cBaseSendMail.Send(cBaseMailMessage)
+            cBaseMailMessage.Dispose()
+            cBaseSendMail.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & "The software will stop running" & vbCrLf & "Please Check!", vbCritical, "Error")
             NimaanNumber = -1
@@ -270,7 +275,7 @@ Public Class frmMain
             If chkLoginSave.CheckState = CheckState.Checked Then
                 Dim sw As New System.IO.StreamWriter(PirsomFile)
                 sw.Write(txtAccountName.Text & vbCrLf)
-                sw.Write(txtAccountPassword.Text)
+                sw.Write(Convert.ToBase64String(ProtectedData.Protect(Encoding.UTF8.GetBytes(txtAccountPassword.Text), Nothing, DataProtectionScope.CurrentUser)))
                 sw.Close()
             End If
         Catch ex As Exception
@@ -335,7 +340,7 @@ Public Class frmMain
             Application.DoEvents()
             If ShlichaPoelet = 1 Then ShlichChadasha = Now.AddMinutes(CDbl(cmbMinutes.Text))
         End If
-        If NimaanNumber = lstRecipients.Items.Count - 1 Then
+        If btnStop.Enabled And NimaanNumber = lstRecipients.Items.Count - 1 Then
             NimaanNumber = -1
             btnStart.Enabled = True
             cmbMinutes.Enabled = True

@@ -95,6 +95,7 @@ Public Class MainFormTests
                    Main.txtAccountName.Text = "saved.account"
                    Main.txtAccountPassword.Text = "saved-password"
                    Main.chkLoginSave.Checked = True
+                   Assert.DoesNotContain("saved-password", File.ReadAllText(LoginFile))
                    Dim NextStart As frmMain = PatachMain()
                    Assert.Equal("saved.account", NextStart.txtAccountName.Text)
                    Assert.Equal("saved-password", NextStart.txtAccountPassword.Text)

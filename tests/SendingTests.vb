@@ -44,6 +44,17 @@ Public Class SendingTests
     End Sub
 
     <Fact>
+    Public Sub ASheetWithNoGoodAddressFinishesOnce()
+        Ui.Run(Sub()
+                   Dim Main As frmMain = MainFormTests.Hatchel(MainFormTests.PatachMain(), "invalid.xlsx", "0.02", Subject)
+                   Ui.Wait(Function() False, 4)
+                   Assert.Equal(1, Ui.Messages.Where(Function(Message) Message.StartsWith("Finished:")).Count())
+                   Assert.True(Main.btnStart.Enabled)
+                   Main.Hide()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub WithoutTheAdsFileTheFixedAdIsSent()
         Ui.Run(Sub()
                    Dim Main As frmMain = MainFormTests.PatachMain()
