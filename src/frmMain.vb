@@ -40,9 +40,7 @@ Public Class frmMain
     Private Sub LoadPirsometByCountryToList()
         Dim NimanNow As String
         Dim EretzNow As String
-        Dim i As Integer = Len(Eretz)
-        i -= 1
-        Dim Eretz02 As String = Mid(Eretz, i, 2)
+        Dim Eretz02 As String = Mid(Eretz, Len(Eretz) - 1, 2)
         Dim objExcel As Excel.Application
         Dim objbook As Excel.Workbook
         Dim objsheet As Excel.Worksheet
@@ -59,7 +57,7 @@ Public Class frmMain
                 NimanNow = objsheet.Cells(LineNumber, 1).value
                 EretzNow = objsheet.Cells(LineNumber, 2).value
                 If EretzNow = Eretz02 Then
-                    lstCpa.Items.Add(CStr(NimanNow))
+                    lstCpa.Items.Add(NimanNow)
                 End If
             End While
         Catch ex As Exception
@@ -121,7 +119,6 @@ Public Class frmMain
         Peilut &= "Choose excel file" & vbCrLf
         ofdExcelFileImported.Filter = "Excel Files (*.xls,*.xlsx)|*.xls;*.xlsx"
         If ofdExcelFileImported.ShowDialog() = DialogResult.OK Then
-            FileName = ofdExcelFileImported.FileName.ToUpper
             FileName = ofdExcelFileImported.FileName
             txtExcelFileName.Text = FileName
             btnStart.Enabled = True
@@ -160,7 +157,7 @@ Public Class frmMain
                 If ValidEmail1(NimanLoad) = False Then
                     MsgBox("The email " & vbCrLf & NimanLoad & vbCrLf & " is in a wrong format", vbCritical, "Format Email Error")
                 Else
-                    lstRecipients.Items.Add(CStr(NimanLoad))
+                    lstRecipients.Items.Add(NimanLoad)
                 End If
             End While
         Catch ex As Exception
@@ -240,9 +237,8 @@ Public Class frmMain
             cBaseSendMail.DeliveryMethod = SmtpDeliveryMethod.Network
             cBaseSendMail.UseDefaultCredentials = False
             cBaseSendMail.Credentials = New NetworkCredential(GmailSender, GmailSenderPass)
-            cBaseSendMail.Port = "587"
+            cBaseSendMail.Port = 587
             cBaseSendMail.Host = "smtp.gmail.com"
-            cBaseMailMessage = New MailMessage
             cBaseMailMessage.From = New MailAddress(GmailSender)
             cBaseMailMessage.To.Add(NimanNow)
             cBaseMailMessage.Subject = txtSubject.Text
@@ -413,7 +409,7 @@ Public Class frmMain
             wbrInternet.Document.GetElementById("your-subject").SetAttribute("value", "Fast Email Machine is Active by: " & KoreUserEmail)
             wbrInternet.Document.GetElementById("your-message").SetAttribute("value", LeSql)
 
-            System.Threading.Thread.Sleep(CInt(1000))
+            System.Threading.Thread.Sleep(1000)
             wbrInternet.AllowNavigation = True
             wbrInternet.Document.Forms(0).InvokeMember("submit")
         Catch ex As Exception
