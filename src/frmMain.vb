@@ -2,7 +2,6 @@ Imports System.Net
 Imports System.Net.Mail
 Imports Microsoft.Office.Interop
 Imports System.IO
-Imports System.Math
 Imports System.Security.Cryptography
 Imports System.Text
 
@@ -19,7 +18,7 @@ Public Class frmMain
     Dim CpaAdsMone As Integer
     Dim Peilut As String = ""
     Dim CpaAdUrl As String = ""
-    Dim NimaanNumber As Integer = 0
+    Dim NimanNumber As Integer = 0
     Dim ShlichChadasha As DateTime = Now.AddMinutes(5000)
     Dim ShlichaPoelet As Integer = 0
     Dim ZmanNotar As TimeSpan
@@ -38,7 +37,7 @@ Public Class frmMain
     End Sub
 
     Private Sub LoadPirsometByCountryToList()
-        Dim NimanNow As String
+        Dim CpaUrlNow As String
         Dim EretzNow As String
         Dim Eretz02 As String = Mid(Eretz, Len(Eretz) - 1, 2)
         Dim objExcel As Excel.Application
@@ -49,15 +48,15 @@ Public Class frmMain
         objExcel = New Excel.Application
         objbook = objExcel.Workbooks.Open(Application.StartupPath & "\cpa.xlsx")
         objsheet = objbook.Worksheets("sheet1")
-        NimanNow = objsheet.Cells(1, 1).value
+        CpaUrlNow = objsheet.Cells(1, 1).value
         EretzNow = objsheet.Cells(1, 2).value
         Try
             While EretzNow <> ""
                 LineNumber += 1
-                NimanNow = objsheet.Cells(LineNumber, 1).value
+                CpaUrlNow = objsheet.Cells(LineNumber, 1).value
                 EretzNow = objsheet.Cells(LineNumber, 2).value
                 If EretzNow = Eretz02 Then
-                    lstCpa.Items.Add(NimanNow)
+                    lstCpa.Items.Add(CpaUrlNow)
                 End If
             End While
         Catch ex As Exception
@@ -72,15 +71,15 @@ Public Class frmMain
     Private Sub KraLoginAccount()
         'Open File With Login credentials
         Try
-            Dim PirsomFile As String = Application.StartupPath & "\login.txt"
-            If File.Exists(PirsomFile) Then
-                Dim sr As New System.IO.StreamReader(PirsomFile)
-                PirsomFile = sr.ReadLine()
-                txtAccountName.Text = PirsomFile
-                PirsomFile = sr.ReadLine()
-                txtAccountPassword.Text = PirsomFile
+            Dim LoginFile As String = Application.StartupPath & "\login.txt"
+            If File.Exists(LoginFile) Then
+                Dim sr As New System.IO.StreamReader(LoginFile)
+                LoginFile = sr.ReadLine()
+                txtAccountName.Text = LoginFile
+                LoginFile = sr.ReadLine()
+                txtAccountPassword.Text = LoginFile
                 sr.Close()
-                txtAccountPassword.Text = Encoding.UTF8.GetString(ProtectedData.Unprotect(Convert.FromBase64String(PirsomFile), Nothing, DataProtectionScope.CurrentUser))
+                txtAccountPassword.Text = Encoding.UTF8.GetString(ProtectedData.Unprotect(Convert.FromBase64String(LoginFile), Nothing, DataProtectionScope.CurrentUser))
             Else
                 txtAccountName.Text = ""
                 txtAccountPassword.Text = ""
@@ -154,7 +153,7 @@ Public Class frmMain
             While NimanLoad <> ""
                 LineNumber += 1
                 NimanLoad = objsheet.Cells(LineNumber, 1).value
-                If ValidEmail1(NimanLoad) = False Then
+                If ValidEmail(NimanLoad) = False Then
                     MsgBox("The email " & vbCrLf & NimanLoad & vbCrLf & " is in a wrong format", vbCritical, "Format Email Error")
                 Else
                     lstRecipients.Items.Add(NimanLoad)
@@ -174,7 +173,7 @@ Public Class frmMain
         Peilut &= "Every: " & cmbMinutes.Text & " Minutes" & vbCrLf
         Peilut &= "Total Recipients: " & lstRecipients.Items.Count & vbCrLf
         ShlichChadasha = Now.AddMinutes(CDbl(cmbMinutes.Text))
-        NimaanNumber = -1
+        NimanNumber = -1
         With prgbRun
             .Value = 0
             .Minimum = 0
@@ -218,17 +217,17 @@ Public Class frmMain
         Dim GmailSender As String = txtAccountName.Text & "@gmail.com"
         Dim GmailSenderPass As String = txtAccountPassword.Text
 
-        Dim Gufezez As String = vbCrLf
+        Dim GufPirsomet As String = vbCrLf
 
         GufHodaa = txtMessage.Text
-        Gufezez &= vbCrLf
-        Gufezez &= vbCrLf
-        Gufezez &= "P.S: I want to share with you something that might be of interest to you ..." & vbCrLf
-        Gufezez &= vbCrLf
-        Gufezez &= AdTitle & vbCrLf
-        Gufezez &= "Click Here ==> " & AdUrl & vbCrLf
+        GufPirsomet &= vbCrLf
+        GufPirsomet &= vbCrLf
+        GufPirsomet &= "P.S: I want to share with you something that might be of interest to you ..." & vbCrLf
+        GufPirsomet &= vbCrLf
+        GufPirsomet &= AdTitle & vbCrLf
+        GufPirsomet &= "Click Here ==> " & AdUrl & vbCrLf
 
-        GufHodaa &= Gufezez
+        GufHodaa &= GufPirsomet
 
         Try
             Dim cBaseSendMail As New SmtpClient
@@ -248,7 +247,7 @@ Public Class frmMain
             cBaseSendMail.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & "The software will stop running" & vbCrLf & "Please Check!", vbCritical, "Error")
-            NimaanNumber = -1
+            NimanNumber = -1
             btnStart.Enabled = True
             cmbMinutes.Enabled = True
             btnStop.Enabled = False
@@ -266,10 +265,10 @@ Public Class frmMain
     Private Sub chkLoginSave_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkLoginSave.CheckedChanged
         Try
             'File with login credentials
-            Dim PirsomFile As String = Application.StartupPath & "\login.txt"
-            File.Create(PirsomFile).Dispose()
+            Dim LoginFile As String = Application.StartupPath & "\login.txt"
+            File.Create(LoginFile).Dispose()
             If chkLoginSave.CheckState = CheckState.Checked Then
-                Dim sw As New System.IO.StreamWriter(PirsomFile)
+                Dim sw As New System.IO.StreamWriter(LoginFile)
                 sw.Write(txtAccountName.Text & vbCrLf)
                 sw.Write(Convert.ToBase64String(ProtectedData.Protect(Encoding.UTF8.GetBytes(txtAccountPassword.Text), Nothing, DataProtectionScope.CurrentUser)))
                 sw.Close()
@@ -319,12 +318,12 @@ Public Class frmMain
         End If
         If ShlichChadasha < Now() Then
             tmrNow.Enabled = False
-            NimaanNumber += 1
-            If NimaanNumber <= lstRecipients.Items.Count - 1 Then
-                NimanNow = lstRecipients.Items(NimaanNumber).ToString()
+            NimanNumber += 1
+            If NimanNumber <= lstRecipients.Items.Count - 1 Then
+                NimanNow = lstRecipients.Items(NimanNumber).ToString()
                 txtRecipientNow.Text = NimanNow
                 lstRecipients.SelectedItems.Clear()
-                lstRecipients.SetSelected(NimaanNumber, True)
+                lstRecipients.SetSelected(NimanNumber, True)
                 ChoosePirsometRandomalit()
                 Application.DoEvents()
                 HatzegAds()
@@ -336,8 +335,8 @@ Public Class frmMain
             Application.DoEvents()
             If ShlichaPoelet = 1 Then ShlichChadasha = Now.AddMinutes(CDbl(cmbMinutes.Text))
         End If
-        If btnStop.Enabled And NimaanNumber = lstRecipients.Items.Count - 1 Then
-            NimaanNumber = -1
+        If btnStop.Enabled And NimanNumber = lstRecipients.Items.Count - 1 Then
+            NimanNumber = -1
             btnStart.Enabled = True
             cmbMinutes.Enabled = True
             btnStop.Enabled = False
@@ -355,7 +354,7 @@ Public Class frmMain
     End Sub
 
     Private Sub btnStop_Click(sender As System.Object, e As System.EventArgs) Handles btnStop.Click
-        NimaanNumber = -1
+        NimanNumber = -1
         btnStart.Enabled = True
         cmbMinutes.Enabled = True
         btnStop.Enabled = False
@@ -417,9 +416,9 @@ Public Class frmMain
         End Try
     End Sub
 
-    Private Function ValidEmail1(ByVal emailAddress As String) As Boolean
+    Private Function ValidEmail(ByVal emailAddress As String) As Boolean
         Dim pos As Integer
-        If NimanLoad.Length = 0 Then
+        If emailAddress.Length = 0 Then
             Return True
         Else
             If emailAddress.IndexOf("@") > -1 Then
