@@ -74,12 +74,10 @@ Public Class frmMain
             Dim LoginFile As String = Application.StartupPath & "\login.txt"
             If File.Exists(LoginFile) Then
                 Dim sr As New System.IO.StreamReader(LoginFile)
-                LoginFile = sr.ReadLine()
-                txtAccountName.Text = LoginFile
-                LoginFile = sr.ReadLine()
-                txtAccountPassword.Text = LoginFile
+                txtAccountName.Text = sr.ReadLine()
+                txtAccountPassword.Text = sr.ReadLine()
                 sr.Close()
-                txtAccountPassword.Text = Encoding.UTF8.GetString(ProtectedData.Unprotect(Convert.FromBase64String(LoginFile), Nothing, DataProtectionScope.CurrentUser))
+                txtAccountPassword.Text = Encoding.UTF8.GetString(ProtectedData.Unprotect(Convert.FromBase64String(txtAccountPassword.Text), Nothing, DataProtectionScope.CurrentUser))
             Else
                 txtAccountName.Text = ""
                 txtAccountPassword.Text = ""
